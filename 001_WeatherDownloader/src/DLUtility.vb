@@ -200,8 +200,8 @@ Public Class DLUtility
         deleted = DeleteAllRecords(mdb_path, myTable)
       End If
 
-      ' Each checked source runs in turn and writes under its own TSTypeID (1 to 10, or 999), so
-      ' several sources share one table.
+      ' Each checked source runs in turn and writes under its own TSTypeID (1 to 10, or the one typed
+      ' for another service), so several sources share one table.
       If myTSForm.D_maxtemp.Checked Then
         tssource = "DAYMET"
         parametername = "max temperature (deg C)"
@@ -279,7 +279,7 @@ Public Class DLUtility
         ' the custom service is not called.
         AdvTSTypeID = CInt(Trim(myTSForm.advTSTypeID.Text))
         AdvHydroID = CInt(Trim(myTSForm.AdvHydroID.Text))
-        result = GetData_for_other(999, tssource, parametername)
+        result = GetData_for_other(AdvTSTypeID, tssource, parametername)
       End If
 
       runtimeHours = Now.Subtract(starttime).Hours

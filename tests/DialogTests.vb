@@ -4,7 +4,7 @@ Imports WeatherDownloader
 Public Class DialogTests
 
     Private Function FilledForm() As TimeSeries_Downloader
-        Populate_Layers(NewApplication(PointLayer("stations", "GCS_North_American_1983", New Object() {-97.5, 30.5, 1, "08158000", "301500097300001"})))
+        Populate_Layers(NewApplication(Stations()))
         Return g_TSForm
     End Function
 

@@ -90,7 +90,7 @@ Namespace ESRI.ArcGIS.Carto
 
         Private ReadOnly m_layers As New List(Of ILayer)
         Private ReadOnly m_elements As New List(Of IElement)
-        Private m_next As Integer
+        Private ReadOnly m_walk As New Sequence(Of IElement)(m_elements)
 
         Public Sub AddLayer(ByVal layer As ILayer)
             m_layers.Add(layer)
@@ -98,7 +98,7 @@ Namespace ESRI.ArcGIS.Carto
 
         Public ReadOnly Property Layers(ByVal uid As Object, ByVal recursive As Boolean) As IEnumLayer Implements IMap.Layers
             Get
-                Return New EnumLayer(m_layers.ToArray())
+                Return New EnumLayer(New Sequence(Of ILayer)(m_layers.ToArray()))
             End Get
         End Property
 
@@ -106,13 +106,11 @@ Namespace ESRI.ArcGIS.Carto
         End Sub
 
         Public Sub Reset() Implements IGraphicsContainer.Reset
-            m_next = 0
+            m_walk.Reset()
         End Sub
 
         Public Function [Next]() As IElement Implements IGraphicsContainer.Next
-            If m_next >= m_elements.Count Then Return Nothing
-            m_next += 1
-            Return m_elements(m_next - 1)
+            Return m_walk.NextItem()
         End Function
 
         Public Sub AddElement(ByVal element As IElement, ByVal zorder As Integer) Implements IGraphicsContainer.AddElement
@@ -126,21 +124,18 @@ Namespace ESRI.ArcGIS.Carto
         Private Class EnumLayer
             Implements IEnumLayer
 
-            Private ReadOnly m_items As ILayer()
-            Private m_index As Integer
+            Private ReadOnly m_walk As Sequence(Of ILayer)
 
-            Public Sub New(ByVal items As ILayer())
-                m_items = items
+            Public Sub New(ByVal walk As Sequence(Of ILayer))
+                m_walk = walk
             End Sub
 
             Public Sub Reset() Implements IEnumLayer.Reset
-                m_index = 0
+                m_walk.Reset()
             End Sub
 
             Public Function [Next]() As ILayer Implements IEnumLayer.Next
-                If m_index >= m_items.Length Then Return Nothing
-                m_index += 1
-                Return m_items(m_index - 1)
+                Return m_walk.NextItem()
             End Function
         End Class
     End Class

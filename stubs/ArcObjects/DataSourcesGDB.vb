@@ -118,19 +118,18 @@ Namespace ESRI.ArcGIS.DataSourcesGDB
             Implements ICursor
 
             Private ReadOnly m_table As Table
-            Private ReadOnly m_rows As DataRow()
-            Private m_index As Integer
+            Private ReadOnly m_rows As Sequence(Of DataRow)
 
             Public Sub New(ByVal table As Table, ByVal rows As DataRow())
                 m_table = table
-                m_rows = rows
+                m_rows = New Sequence(Of DataRow)(rows)
             End Sub
 
             Public Function NextRow() As IRow Implements ICursor.NextRow
-                If m_index >= m_rows.Length Then Return Nothing
-                m_index += 1
-                Dim row As New RowBuffer(m_rows(m_index - 1).ItemArray.Length)
-                m_rows(m_index - 1).ItemArray.CopyTo(row.Values, 0)
+                Dim data As DataRow = m_rows.NextItem()
+                If data Is Nothing Then Return Nothing
+                Dim row As New RowBuffer(data.ItemArray.Length)
+                data.ItemArray.CopyTo(row.Values, 0)
                 Return row
             End Function
 

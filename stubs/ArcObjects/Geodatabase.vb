@@ -185,7 +185,7 @@ Namespace ESRI.ArcGIS.Geodatabase
         End Property
 
         Public Function Update(ByVal filter As IQueryFilter, ByVal recycling As Boolean) As IFeatureCursor Implements IFeatureClass.Update
-            Return New FeatureCursor(Features.ToArray())
+            Return New FeatureCursor(New Sequence(Of IFeature)(Features.ToArray()))
         End Function
 
         Public Function FeatureCount(ByVal filter As IQueryFilter) As Integer Implements IFeatureClass.FeatureCount
@@ -195,17 +195,14 @@ Namespace ESRI.ArcGIS.Geodatabase
         Private Class FeatureCursor
             Implements IFeatureCursor
 
-            Private ReadOnly m_items As IFeature()
-            Private m_index As Integer
+            Private ReadOnly m_walk As Sequence(Of IFeature)
 
-            Public Sub New(ByVal items As IFeature())
-                m_items = items
+            Public Sub New(ByVal walk As Sequence(Of IFeature))
+                m_walk = walk
             End Sub
 
             Public Function NextFeature() As IFeature Implements IFeatureCursor.NextFeature
-                If m_index >= m_items.Length Then Return Nothing
-                m_index += 1
-                Return m_items(m_index - 1)
+                Return m_walk.NextItem()
             End Function
         End Class
     End Class

@@ -11,20 +11,18 @@ Namespace ESRI.ArcGIS.esriSystem
         Implements ISet
 
         Private ReadOnly m_items As New List(Of Object)
-        Private m_index As Integer
+        Private ReadOnly m_walk As New Sequence(Of Object)(m_items)
 
         Public Sub Add(ByVal unk As Object) Implements ISet.Add
             If Not m_items.Contains(unk) Then m_items.Add(unk)
         End Sub
 
         Public Sub Reset() Implements ISet.Reset
-            m_index = 0
+            m_walk.Reset()
         End Sub
 
         Public Function [Next]() As Object Implements ISet.Next
-            If m_index >= m_items.Count Then Return Nothing
-            m_index += 1
-            Return m_items(m_index - 1)
+            Return m_walk.NextItem()
         End Function
     End Class
 

@@ -88,4 +88,13 @@ Public Class CommandDialogTests
         Assert.That(Rows(geodatabase), Has.Length.EqualTo(1))
     End Sub
 
+    <Test>
+    Public Sub PressedAgainAfterAWrongInputTheDialogListsEachLayerOnce()
+        Dim app As ESRI.ArcGIS.Framework.Application = NewApplication(Stations())
+        Click(app, Sub(form) form.exportpath.Text = "ts.txt", True)
+        Dim layers As String() = Nothing
+        Click(app, Sub(form) layers = form.input_layer.Items.Cast(Of String).ToArray(), False, True)
+        Assert.That(layers, Iz.EqualTo({"stations"}))
+    End Sub
+
 End Class

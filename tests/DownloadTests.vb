@@ -34,6 +34,21 @@ Public Class DownloadTests
     End Sub
 
     <Test>
+    Public Sub DeleteAllRecordsEmptiesTheTableNamedOnly()
+        Dim geodatabase As String = NewGeodatabase()
+        Dim data As New DataSet
+        data.ReadXml(geodatabase, XmlReadMode.ReadSchema)
+        Dim other As DataTable = data.Tables("TimeSeries").Copy()
+        other.TableName = "Other"
+        data.Tables.Add(other)
+        data.WriteXml(geodatabase, XmlWriteMode.WriteSchema)
+        Assert.That(DeleteAllRecords(geodatabase, "Other"), Iz.True)
+        data = New DataSet
+        data.ReadXml(geodatabase, XmlReadMode.ReadSchema)
+        Assert.That({data.Tables("TimeSeries").Rows.Count, data.Tables("Other").Rows.Count}, Iz.EqualTo({1, 0}))
+    End Sub
+
+    <Test>
     Public Sub DaymetWritesEachCheckedVariableOfEachPointBetweenTheDates()
         Dim geodatabase As String = NewGeodatabase()
         Download(Stations(), geodatabase, Sub(form)

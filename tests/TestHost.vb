@@ -56,8 +56,8 @@ Friend Module TestHost
     End Function
 
     ''' <summary>Presses the command; fill sets the dialog, then OK or Cancel is pressed. Returns the texts of the message boxes closed.</summary>
-    Public Function Click(ByVal app As ESRI.ArcGIS.Framework.Application, ByVal fill As Action(Of TimeSeries_Downloader), ByVal ok As Boolean) As List(Of String)
-        g_TSForm = Nothing
+    Public Function Click(ByVal app As ESRI.ArcGIS.Framework.Application, ByVal fill As Action(Of TimeSeries_Downloader), ByVal ok As Boolean, Optional ByVal sameForm As Boolean = False) As List(Of String)
+        If Not sameForm Then g_TSForm = Nothing
         Dim command As New DLUtility
         command.OnCreate(app)
         Dim messages As New List(Of String)

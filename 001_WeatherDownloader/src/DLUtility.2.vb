@@ -165,7 +165,7 @@ Partial Public Class DLUtility
         ' runs per feature, so rows written for earlier features stay in the table when it exits.
         If pFeature.Shape.SpatialReference.Name <> "GCS_North_American_1983" And tssource <> "USGS" And tssource <> "USGS_GW" Then
           MsgBox("Weather Downloader currently works with point layers in geographic coordinates (i.e. decimal degrees) only.  Please project the selected layer into GCS_North_American_1983 and then rerun Weather Downloader again.  Thank you")
-          Exit Function
+          Exit Try
         End If
 
         Station = longitude & ", " & latitude
@@ -304,6 +304,8 @@ Partial Public Class DLUtility
           Next
 
         End If
+        ' The buffered insert cursor writes its rows to the table only when flushed.
+        pCursor.Flush()
 
         ' Advancing must stay the last step of the loop body, or a feature is skipped or repeated.
         pFeature = pFeatureCursor.NextFeature
@@ -325,8 +327,7 @@ Partial Public Class DLUtility
       MsgBox(ex.Message)
     End Try
 
-    ' Runs after the Try, so it also runs when an error was caught, but not after the Exit
-    ' Function in the coordinate check.
+    ' Runs after the Try, so it also runs when an error was caught or the coordinate check left.
     DeleteElementWithName("Renrorel's Very Special Point Shape", mxdoc.ActiveView)
 
   End Function
@@ -422,6 +423,7 @@ Partial Public Class DLUtility
         pRowBuff.Value(TSValue_Field) = CDbl(values(i).Value)
         pCursor.InsertRow(pRowBuff)
       Next
+      pCursor.Flush()
       pTable = Nothing
 
       pWorkspaceFact = Nothing

@@ -25,7 +25,7 @@ Module Graphics
         While (Not pElementProps Is Nothing)
             If pElementProps.Name = "Dana's Very Special Point Shape" Then
                 pGC.DeleteElement(pElementProps)
-                pAV.PartialRefresh(ESRI.ArcGIS.Carto.esriViewDrawPhase.esriViewGraphicSelection, pElementProps, Nothing)
+                pAV.PartialRefresh(ESRI.ArcGIS.Carto.esriViewDrawPhase.esriViewGraphics, pElementProps, Nothing)
             End If
             pElementProps = pID.Next
         End While
@@ -74,7 +74,7 @@ Module Graphics
 
         pGC.AddElement(pElem, 0)
 
-        pAV.PartialRefresh(ESRI.ArcGIS.Carto.esriViewDrawPhase.esriViewGraphicSelection, pElem, Nothing)
+        pAV.PartialRefresh(ESRI.ArcGIS.Carto.esriViewDrawPhase.esriViewGraphics, pElem, Nothing)
 
     End Sub
 End Module

@@ -13,6 +13,7 @@ Module IO_related
         LayerList.Clear()
 
         'clear the layer box and then add layers to combo box
+        g_TSForm.input_layer.Items.Clear()
         Dim pMxDoc As ESRI.ArcGIS.ArcMapUI.IMxDocument
         pMxDoc = AppRef.Document
 
@@ -150,11 +151,11 @@ Module IO_related
         ' Opens a personal geodatabase (.mdb) file; a failure throws rather than returning False.
         pFeatureWorkspace = pWorkspaceFact.OpenFromFile(GDBName, 0)
 
-        'delete all rows of the time series table
+        'delete all rows of the named table
         Dim pTable As ESRI.ArcGIS.Geodatabase.ITable
         Dim RowQueryFilter As ESRI.ArcGIS.Geodatabase.IQueryFilter
 
-        pTable = pFeatureWorkspace.OpenTable("TimeSeries")
+        pTable = pFeatureWorkspace.OpenTable(TableName)
         RowQueryFilter = New ESRI.ArcGIS.Geodatabase.QueryFilter
         Dim OIDFieldName As String = pTable.OIDFieldName
         ' An object ID converted to text never equals this literal, so the filter matches every

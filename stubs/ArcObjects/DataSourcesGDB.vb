@@ -1,6 +1,7 @@
 ' Stand-in for ArcObjects' ESRI.ArcGIS.DataSourcesGDB: the personal geodatabase. There is no
 ' Microsoft Access here, so a geodatabase is a System.Data DataSet stored at its path as XML with
-' its schema. Rows are kept for real: each inserted row and each delete writes the file.
+' its schema. Rows are kept for real: each delete, each row inserted unbuffered and each Flush of a
+' buffered insert cursor writes the file; rows a buffered cursor holds are not written until then.
 Imports System.Text.RegularExpressions
 Imports ESRI.ArcGIS.Geodatabase
 
@@ -74,11 +75,11 @@ Namespace ESRI.ArcGIS.DataSourcesGDB
             End Property
 
             Public Function Update(ByVal filter As IQueryFilter, ByVal recycling As Boolean) As ICursor Implements ITable.Update
-                Return New Cursor(Me, m_table.Select(Where(filter)))
+                Return New Cursor(Me, m_table.Select(Where(filter)), False)
             End Function
 
             Public Function Insert(ByVal useBuffering As Boolean) As ICursor Implements ITable.Insert
-                Return New Cursor(Me, New DataRow() {})
+                Return New Cursor(Me, New DataRow() {}, useBuffering)
             End Function
 
             Public Function CreateRowBuffer() As IRowBuffer Implements ITable.CreateRowBuffer
@@ -99,7 +100,7 @@ Namespace ESRI.ArcGIS.DataSourcesGDB
                 Return Regex.Replace(filter.WhereClause, "cstr\(([^()]*)\)", "Convert($1, 'System.String')", RegexOptions.IgnoreCase)
             End Function
 
-            Public Function InsertRow(ByVal buffer As IRowBuffer) As Object
+            Public Function InsertRow(ByVal buffer As IRowBuffer, ByVal buffered As Boolean) As Object
                 Dim row As DataRow = m_table.NewRow()
                 For i As Integer = 0 To m_table.Columns.Count - 1
                     row(i) = If(buffer.Value(i), DBNull.Value)
@@ -109,9 +110,13 @@ Namespace ESRI.ArcGIS.DataSourcesGDB
                 row(OIDFieldName) = oid
                 m_table.Rows.Add(row)
                 m_table.AcceptChanges()
-                m_save()
+                If Not buffered Then Save()
                 Return oid
             End Function
+
+            Public Sub Save()
+                m_save()
+            End Sub
         End Class
 
         Private Class Cursor
@@ -119,10 +124,12 @@ Namespace ESRI.ArcGIS.DataSourcesGDB
 
             Private ReadOnly m_table As Table
             Private ReadOnly m_rows As Sequence(Of DataRow)
+            Private ReadOnly m_buffered As Boolean
 
-            Public Sub New(ByVal table As Table, ByVal rows As DataRow())
+            Public Sub New(ByVal table As Table, ByVal rows As DataRow(), ByVal buffered As Boolean)
                 m_table = table
                 m_rows = New Sequence(Of DataRow)(rows)
+                m_buffered = buffered
             End Sub
 
             Public Function NextRow() As IRow Implements ICursor.NextRow
@@ -134,8 +141,12 @@ Namespace ESRI.ArcGIS.DataSourcesGDB
             End Function
 
             Public Function InsertRow(ByVal buffer As IRowBuffer) As Object Implements ICursor.InsertRow
-                Return m_table.InsertRow(buffer)
+                Return m_table.InsertRow(buffer, m_buffered)
             End Function
+
+            Public Sub Flush() Implements ICursor.Flush
+                m_table.Save()
+            End Sub
         End Class
 
         Private Class RowBuffer

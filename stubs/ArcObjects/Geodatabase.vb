@@ -38,6 +38,7 @@ Namespace ESRI.ArcGIS.Geodatabase
     Public Interface ICursor
         Function NextRow() As IRow
         Function InsertRow(ByVal buffer As IRowBuffer) As Object
+        Sub Flush()
     End Interface
 
     Public Interface ITable

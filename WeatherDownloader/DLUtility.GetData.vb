@@ -30,7 +30,7 @@ Partial Public Class DLUtility
 
     Dim mxdoc As IMxDocument
     Dim pQueryFilter As ESRI.ArcGIS.Geodatabase.IQueryFilter = New ESRI.ArcGIS.Geodatabase.QueryFilterClass
-    Dim m_Daymet_Proxy As New HydroObjects.WebServiceWrapper
+    Dim proxy As New HydroObjects.WebServiceWrapper
 
 
     Try
@@ -51,21 +51,17 @@ Partial Public Class DLUtility
       Dim latitude As Double
       Dim i As Long
       Dim subarray() As String
-      Dim featurelist As Object
+      Dim response As Object
       Dim values As Object
-      Dim Myoutput As String
-      Dim starttime_generic As Date = Date.UtcNow
 
 
-      Dim ptMap As IMap
       Dim inputLayer As IFeatureLayer
       Dim inputFeatureClass As IFeatureClass
       Dim pFeature As IFeature
       Dim Station As String
-      Dim PommesFrites As Long
+      Dim FeatureID As Long
       Dim station_num As Integer
       Dim point As IPoint
-      Dim pTable As ITable
       Dim TimeSeriesTable As ITable
       Dim pFeatureCursor As IFeatureCursor
       Dim pRowBuff As IRowBuffer
@@ -81,13 +77,10 @@ Partial Public Class DLUtility
       Dim USGS_ID_field As Long
       Dim USGS_GW_ID_field As Long
       Dim Myrow As IRow
-      Dim myTable As String
-      Dim OBJECTID_Field_TS As Long
       Dim NumFeatures As Integer
 
 
       mxdoc = m_app.Document
-      ptMap = mxdoc.FocusMap
 
 
       ' LayerList is indexed by the combo's SelectedIndex, so its order must match the input_layer
@@ -103,8 +96,6 @@ Partial Public Class DLUtility
 
       'access database parameters
       mdb_path = myTSForm.exportpath.Text
-      Myoutput = mdb_path
-      myTable = "TimeSeries"
 
 
       'open up mdb workspace and table
@@ -117,7 +108,6 @@ Partial Public Class DLUtility
       pCursor = TimeSeriesTable.Update(Nothing, False)
       Myrow = pCursor.NextRow
       pRowBuff = TimeSeriesTable.CreateRowBuffer
-      OBJECTID_Field_TS = TimeSeriesTable.Fields.FindField("OBJECTID")
       FeatureID_Field = TimeSeriesTable.Fields.FindField("FeatureID")
       TSTypeID_Field = TimeSeriesTable.Fields.FindField("TSTypeID")
       TSDateTime_Field = TimeSeriesTable.Fields.FindField("TSDateTime")
@@ -128,8 +118,8 @@ Partial Public Class DLUtility
       ID_field = inputFeatureClass.Fields.FindField(myTSForm.ID_field.Text)  'fields are 0 based
       ' Both USGS ID fields are looked up for every source but read only by the USGS and USGS_GW
       ' branches.
-      USGS_ID_field = inputFeatureClass.Fields.FindField((myTSForm.USGS_ID_Field.Text))
-      USGS_GW_ID_field = inputFeatureClass.Fields.FindField((myTSForm.USGS_GW_ID_Field.Text))
+      USGS_ID_field = inputFeatureClass.Fields.FindField(myTSForm.USGS_ID_Field.Text)
+      USGS_GW_ID_field = inputFeatureClass.Fields.FindField(myTSForm.USGS_GW_ID_Field.Text)
       NumFeatures = 0
       ' An empty filter counts all features. The count is used only for the "n of N" status text.
       NumFeatures = inputFeatureClass.FeatureCount(pQueryFilter)
@@ -155,7 +145,7 @@ Partial Public Class DLUtility
         m_app.StatusBar.Message(0) = "Processing location " & station_num & " of " & NumFeatures & " for " & parametername
         ' This ID becomes FeatureID on every row and is later passed through CInt, so it must fit
         ' in an Integer.
-        PommesFrites = pFeature.Value(ID_field)
+        FeatureID = pFeature.Value(ID_field)
 
 
         longitude = point.X
@@ -186,10 +176,10 @@ Partial Public Class DLUtility
           subarray(4) = ""
 
           Try
-            featurelist = m_Daymet_Proxy.InvokeCall("http://water.sdsc.edu/wateroneflow/DAYMET/Service.asmx?WSDL", "DAYMET", "GetValuesObject", subarray, True)
+            response = proxy.InvokeCall("http://water.sdsc.edu/wateroneflow/DAYMET/Service.asmx?WSDL", "DAYMET", "GetValuesObject", subarray, True)
             ' Late-bound access. A failed request or a missing member lands in the Catch and
             ' counts as no data for this location.
-            values = featurelist.timeSeries.values.Value
+            values = response.timeSeries.values.Value
           Catch ex As Exception
             values = Nothing
           End Try
@@ -207,8 +197,8 @@ Partial Public Class DLUtility
           subarray(4) = ""
 
           Try
-            featurelist = m_Daymet_Proxy.InvokeCall("http://water.sdsc.edu/wateroneflow/NAM12k/Service.asmx?WSDL", "NAM12KM", "GetValuesObject", subarray, True)
-            values = featurelist.timeSeries.values.Value
+            response = proxy.InvokeCall("http://water.sdsc.edu/wateroneflow/NAM12k/Service.asmx?WSDL", "NAM12KM", "GetValuesObject", subarray, True)
+            values = response.timeSeries.values.Value
           Catch ex As Exception
             values = Nothing
           End Try
@@ -229,8 +219,8 @@ Partial Public Class DLUtility
           subarray(4) = ""
 
           Try
-            featurelist = m_Daymet_Proxy.InvokeCall("http://water.sdsc.edu/wateroneflow/NWIS/DailyValues.asmx?WSDL", "NWISDailyValues", "GetValuesObject", subarray, True)
-            values = featurelist.timeSeries.values.Value
+            response = proxy.InvokeCall("http://water.sdsc.edu/wateroneflow/NWIS/DailyValues.asmx?WSDL", "NWISDailyValues", "GetValuesObject", subarray, True)
+            values = response.timeSeries.values.Value
           Catch ex As Exception
             values = Nothing
           End Try
@@ -248,8 +238,8 @@ Partial Public Class DLUtility
           subarray(4) = ""
 
           Try
-            featurelist = m_Daymet_Proxy.InvokeCall("http://water.sdsc.edu/wateroneflow/NWIS/Groundwater.asmx?wsdl", "NWISGroundWater", "GetValuesObject", subarray, True)
-            values = featurelist.timeSeries.values.Value
+            response = proxy.InvokeCall("http://water.sdsc.edu/wateroneflow/NWIS/Groundwater.asmx?wsdl", "NWISGroundWater", "GetValuesObject", subarray, True)
+            values = response.timeSeries.values.Value
           Catch ex As Exception
             values = Nothing
           End Try
@@ -262,11 +252,10 @@ Partial Public Class DLUtility
           Unavailable_Stations = Unavailable_Stations + 1
           System.Windows.Forms.Application.DoEvents()
           m_app.StatusBar.Message(0) = "Could not load time series for station.  Skipping to next station."
-          Dim yayorNay As Boolean = False
           ' Insert(True) opens a buffered insert cursor. Each InsertRow takes the current contents
           ' of the shared row buffer.
           pCursor = TimeSeriesTable.Insert(True)
-          pRowBuff.Value(FeatureID_Field) = CInt(PommesFrites)
+          pRowBuff.Value(FeatureID_Field) = CInt(FeatureID)
           If tssource = "UNIDATA" Then
             pRowBuff.Value(TSTypeID_Field) = 8
           Else
@@ -278,13 +267,12 @@ Partial Public Class DLUtility
 
         Else
 
-          Dim mytest As Boolean = False
           pCursor = TimeSeriesTable.Insert(True)
           ' values is zero-based, and one row is written per element. The buffer is reused, so
           ' every field is set again on each pass.
           For i = 0 To UBound(values, 1)
 
-            pRowBuff.Value(FeatureID_Field) = CInt(PommesFrites)
+            pRowBuff.Value(FeatureID_Field) = CInt(FeatureID)
 
 
             If tssource = "UNIDATA" Then
@@ -313,7 +301,6 @@ Partial Public Class DLUtility
       Loop
       pFeature = Nothing
       pFeatureCursor = Nothing
-      pTable = Nothing
 
       pWorkspaceFact = Nothing
       pFeatureWorkspace = Nothing
@@ -337,43 +324,35 @@ Partial Public Class DLUtility
   ''' </summary>
   Private Function GetData_for_other(ByVal parametercode As Long, ByVal tssource As String, ByVal parametername As String) As String
 
-    Dim m_Daymet_Proxy As New HydroObjects.WebServiceWrapper
+    Dim proxy As New HydroObjects.WebServiceWrapper
 
     Try
 
       Dim myTSForm As TimeSeries_Downloader = g_TSForm 'stash the reference to calling form in a variable
-      Dim NumFeatures As Integer
 
 
       'index and parameter variables
       Dim i As Long
       Dim subarray() As String
-      Dim featurelist As Object
+      Dim response As Object
       Dim values As Object
 
       'variables used to write ts data to database
-      Dim Myoutput As String
-      Dim pTable As ITable
       Dim TimeSeriesTable As ITable
       Dim pCursor As ICursor
       Dim pRowBuff As IRowBuffer
       Dim Myrow As IRow
       Dim pFeatureWorkspace As IFeatureWorkspace
       Dim mdb_path As String
-      Dim myTable As String
 
       Dim FeatureID_Field As Long
-      Dim OBJECTID_Field_TS As Long
       Dim TSTypeID_Field As Long
       Dim TSDateTime_Field As Long
       Dim TSValue_Field As Long
 
 
-      NumFeatures = 0
       'access database parameters
       mdb_path = myTSForm.exportpath.Text
-      Myoutput = mdb_path
-      myTable = "TimeSeries"
       Dim pWorkspaceFact As IWorkspaceFactory
 
       pWorkspaceFact = New AccessWorkspaceFactory
@@ -385,14 +364,13 @@ Partial Public Class DLUtility
       pCursor = TimeSeriesTable.Update(Nothing, False)
       Myrow = pCursor.NextRow
       pRowBuff = TimeSeriesTable.CreateRowBuffer
-      OBJECTID_Field_TS = TimeSeriesTable.Fields.FindField("OBJECTID")
       FeatureID_Field = TimeSeriesTable.Fields.FindField("FeatureID")
       TSTypeID_Field = TimeSeriesTable.Fields.FindField("TSTypeID")
       TSDateTime_Field = TimeSeriesTable.Fields.FindField("TSDateTime")
       TSValue_Field = TimeSeriesTable.Fields.FindField("TSValue")
 
-      Dim PommesFrites As Integer
-      PommesFrites = AdvHydroID
+      Dim FeatureID As Integer
+      FeatureID = AdvHydroID
       ReDim subarray(4)
       subarray(0) = AdvParam(0)
       subarray(1) = AdvParam(1)
@@ -403,28 +381,26 @@ Partial Public Class DLUtility
 
       ' WSDL, service name and method come straight from the form. The five parameters are passed
       ' as strings in box order.
-      featurelist = m_Daymet_Proxy.InvokeCall(AdvWSDL, AdvWSName, AdvMethod, subarray, True)
+      response = proxy.InvokeCall(AdvWSDL, AdvWSName, AdvMethod, subarray, True)
 
       ' The response must have the same timeSeries.values.Value shape as the services in GetData,
       ' or the late-bound access throws.
-      values = featurelist.timeSeries.values.Value
+      values = response.timeSeries.values.Value
       If values Is Nothing Then
         ' Unlike GetData, no placeholder row is written. The exception is caught below and shown
         ' in a message box.
         Throw New Exception("Could not load time series")
       End If
 
-      Dim mytest As Boolean = False
       pCursor = TimeSeriesTable.Insert(True)
       For i = 0 To UBound(values, 1)
-        pRowBuff.Value(FeatureID_Field) = PommesFrites
+        pRowBuff.Value(FeatureID_Field) = FeatureID
         pRowBuff.Value(TSTypeID_Field) = CInt(parametercode)
         pRowBuff.Value(TSDateTime_Field) = CDate(values(i).DateTime)
         pRowBuff.Value(TSValue_Field) = CDbl(values(i).Value)
         pCursor.InsertRow(pRowBuff)
       Next
       pCursor.Flush()
-      pTable = Nothing
 
       pWorkspaceFact = Nothing
       pFeatureWorkspace = Nothing

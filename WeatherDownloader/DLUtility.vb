@@ -144,10 +144,8 @@ Public Class DLUtility
     Dim runtimeMinutes As Integer
     Dim parametercode As Long
     Dim parametername As String
-    Dim result As String
     Dim runtimeSeconds As Integer
     Dim myTable As String
-    Dim deleted As Boolean
     Dim starttime As Date
     Dim runtimeTotal As Long
     Dim tssource As String
@@ -174,7 +172,6 @@ Public Class DLUtility
       m_pMouseCursor.SetCursor(2)
       System.Windows.Forms.Application.DoEvents()
       starttime = Now
-      deleted = False
 
       If g_TSForm.ID_field.Text = "" Then
         MsgBox(" Error: FeatureClass does not have an integer field that can serve as an identifier field.")
@@ -197,7 +194,7 @@ Public Class DLUtility
       If myTSForm.ReplaceOption.Checked Then
         ' Replace empties the whole TimeSeries table once, before any source runs. Rows from every
         ' source checked in this run then accumulate, while Append keeps earlier rows.
-        deleted = DeleteAllRecords(mdb_path, myTable)
+        DeleteAllRecords(mdb_path, myTable)
       End If
 
       ' Each checked source runs in turn and writes under its own TSTypeID (1 to 10, or the one typed
@@ -206,61 +203,61 @@ Public Class DLUtility
         tssource = "DAYMET"
         parametername = "max temperature (deg C)"
         parametercode = 1
-        result = GetData(parametercode, tssource, parametername)
+        GetData(parametercode, tssource, parametername)
       End If
       If myTSForm.D_mintemp.Checked Then
         tssource = "DAYMET"
         parametercode = 2
         parametername = "min temperature (deg C)"
-        result = GetData(parametercode, tssource, parametername)
+        GetData(parametercode, tssource, parametername)
       End If
       If myTSForm.D_avgtemp.Checked Then
         tssource = "DAYMET"
         parametercode = 3
         parametername = "average temperature (deg C)"
-        result = GetData(parametercode, tssource, parametername)
+        GetData(parametercode, tssource, parametername)
       End If
       If myTSForm.D_precip.Checked Then
         tssource = "DAYMET"
         parametercode = 4
         parametername = "precipitation (cm)"
-        result = GetData(parametercode, tssource, parametername)
+        GetData(parametercode, tssource, parametername)
       End If
       If myTSForm.D_vapor.Checked Then
         tssource = "DAYMET"
         parametercode = 5
         parametername = "vapor pressure (Pa)"
-        result = GetData(parametercode, tssource, parametername)
+        GetData(parametercode, tssource, parametername)
       End If
       If myTSForm.D_solar.Checked Then
         tssource = "DAYMET"
         parametercode = 6
         parametername = "solar radiation (W/m-2)"
-        result = GetData(parametercode, tssource, parametername)
+        GetData(parametercode, tssource, parametername)
       End If
       If myTSForm.D_daylength.Checked Then
         tssource = "DAYMET"
         parametercode = 7
         parametername = "day length (s)"
-        result = GetData(parametercode, tssource, parametername)
+        GetData(parametercode, tssource, parametername)
       End If
       If myTSForm.U_totprecip.Checked Then
         tssource = "UNIDATA"
         parametercode = 8
         parametername = "precipitation (kg m-2 or mm)"
-        result = GetData(8, tssource, parametername)
+        GetData(parametercode, tssource, parametername)
       End If
       If myTSForm.USGS_DailyStreamFlow.Checked Then
         tssource = "USGS"
         parametercode = 9
         parametername = "daily streamflow (cfs)"
-        result = GetData(9, tssource, parametername)
+        GetData(parametercode, tssource, parametername)
       End If
       If myTSForm.USGS_GW_level.Checked Then
         tssource = "USGS_GW"
         parametercode = 10
         parametername = "groundwater level (ft below surface)"
-        result = GetData(10, tssource, parametername)
+        GetData(parametercode, tssource, parametername)
       End If
       If myTSForm.Other_box.Checked Then
         tssource = "OTHER WEBSERVICE"
@@ -279,7 +276,7 @@ Public Class DLUtility
         ' the custom service is not called.
         AdvTSTypeID = CInt(Trim(myTSForm.advTSTypeID.Text))
         AdvHydroID = CInt(Trim(myTSForm.AdvHydroID.Text))
-        result = GetData_for_other(AdvTSTypeID, tssource, parametername)
+        GetData_for_other(AdvTSTypeID, tssource, parametername)
       End If
 
       runtimeHours = Now.Subtract(starttime).Hours

@@ -60,12 +60,10 @@ Module Graphics
 
         Dim pElem As ESRI.ArcGIS.Carto.IElement
         Dim pMarkerElem As ESRI.ArcGIS.Carto.IMarkerElement
-        Dim pDisplayGeometry As ESRI.ArcGIS.Geometry.IGeometry
         Dim pElemProps As ESRI.ArcGIS.Carto.IElementProperties
 
-        pDisplayGeometry = pShape
         pElem = New ESRI.ArcGIS.Carto.MarkerElement
-        pElem.Geometry = pDisplayGeometry
+        pElem.Geometry = pShape
         pElemProps = pElem
         pMarkerElem = pElem
         pMarkerElem.Symbol = theMarkerSymbol

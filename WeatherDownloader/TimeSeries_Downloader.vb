@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class TimeSeries_Downloader
 
-    Private Sub TimeSeries_Downloader2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub TimeSeries_Downloader_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 
@@ -94,36 +94,33 @@ Public Class TimeSeries_Downloader
     End Sub
 
     Private Sub AdvWSDL_box_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles AdvWSDL_box.SelectedIndexChanged
-        Dim num As Long = 8
         Dim ind As Long
         Dim StartDay As Date
         Dim EndDay As Date
-        Dim WSDLs(7) As String
         Dim WSnames(7) As String
         Dim Methods(7) As String
         Dim Locations(7) As String
         Dim Variables(7) As String
         Dim StartDates(7) As String
         Dim EndDates(7) As String
-        Dim AuthCodes(7) As String
 
-        WSDLs(0) = "WaterOneFlow"
-        WSDLs(1) = "NWISDailyValues"
-        WSDLs(2) = "NWISInstantaneousIrregularData"
-        WSDLs(3) = "NWISUnitValues"
-        WSDLs(4) = "NWISGroundWater"
-        WSDLs(5) = "DAYMET"
-        WSDLs(6) = "MODIS"
-        WSDLs(7) = "NAM12KM"
+        WSnames(0) = "WaterOneFlow"
+        WSnames(1) = "NWISDailyValues"
+        WSnames(2) = "NWISInstantaneousIrregularData"
+        WSnames(3) = "NWISUnitValues"
+        WSnames(4) = "NWISGroundWater"
+        WSnames(5) = "DAYMET"
+        WSnames(6) = "MODIS"
+        WSnames(7) = "NAM12KM"
 
-        WSnames(0) = "GetValuesObject"
-        WSnames(1) = "GetValuesObject"
-        WSnames(2) = "GetValuesObject"
-        WSnames(3) = "GetValuesObject"
-        WSnames(4) = "GetValuesObject"
-        WSnames(5) = "GetValuesObject"
-        WSnames(6) = "GetValuesObject"
-        WSnames(7) = "GetValuesObject"
+        Methods(0) = "GetValuesObject"
+        Methods(1) = "GetValuesObject"
+        Methods(2) = "GetValuesObject"
+        Methods(3) = "GetValuesObject"
+        Methods(4) = "GetValuesObject"
+        Methods(5) = "GetValuesObject"
+        Methods(6) = "GetValuesObject"
+        Methods(7) = "GetValuesObject"
 
         Locations(0) = "OD:9"
         Locations(1) = "NWIS:10263500"
@@ -169,15 +166,15 @@ Public Class TimeSeries_Downloader
         ' these eight entries. If the text matches no item, the loop ends with ind equal to
         ' Items.Count.
         For ind = 0 To AdvWSDL_box.Items.Count - 1
-            If AdvWSDL_box.Text = AdvWSDL_box.Items(CInt(ind)).ToString Then Exit For
+            If AdvWSDL_box.Text = AdvWSDL_box.Items(ind).ToString Then Exit For
         Next
 
-        AdvWSName_box.Text = WSDLs(CInt(ind))
-        AdvMethod_box.Text = WSnames(CInt(ind))
-        AdvParam1_box.Text = Locations(CInt(ind))
-        AdvParam2_box.Text = Variables(CInt(ind))
-        AdvParam3_box.Text = StartDates(CInt(ind))
-        AdvParam4_box.Text = EndDates(CInt(ind))
+        AdvWSName_box.Text = WSnames(ind)
+        AdvMethod_box.Text = Methods(ind)
+        AdvParam1_box.Text = Locations(ind)
+        AdvParam2_box.Text = Variables(ind)
+        AdvParam3_box.Text = StartDates(ind)
+        AdvParam4_box.Text = EndDates(ind)
         ' Every selection blanks the authentication code, whatever was typed there before.
         AdvParam5_box.Text = ""
 
